@@ -1,0 +1,55 @@
+-- The EMR database of the special care instructions page, with a few master rows.
+CREATE DATABASE IF NOT EXISTS emr;
+CREATE USER IF NOT EXISTS 'emr'@'localhost' IDENTIFIED BY 'emr';
+GRANT ALL ON emr.* TO 'emr'@'localhost';
+USE emr;
+
+CREATE TABLE IF NOT EXISTS SPECIAL_CARE_ITEM (
+  SC_CODE VARCHAR(10) NOT NULL PRIMARY KEY,
+  SC_DESC VARCHAR(200) NOT NULL
+);
+
+CREATE TABLE IF NOT EXISTS SPECIAL_CARE_TEMPLATE (
+  SCC_CODE VARCHAR(10) NOT NULL PRIMARY KEY,
+  SCC_DESC VARCHAR(200) NOT NULL,
+  DO_CODE VARCHAR(10) NOT NULL
+);
+
+CREATE TABLE IF NOT EXISTS SPECIAL_CARE_TEMPLATE_ITEM (
+  SCC_CODE VARCHAR(10) NOT NULL,
+  SCN_CODE VARCHAR(10) NOT NULL,
+  PRIMARY KEY (SCC_CODE, SCN_CODE)
+);
+
+-- NMARK, MARK_DATE and NURREMARK are written by the nursing side of the hospital system.
+CREATE TABLE IF NOT EXISTS SPECIAL_CARE_REQUEST (
+  SCC_SLNO INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  IP_NO VARCHAR(20) NOT NULL,
+  DO_CODE VARCHAR(10) NOT NULL,
+  SCN_CODE VARCHAR(10) NOT NULL,
+  SCC_REMARK VARCHAR(2000) NULL,
+  HO_CODE VARCHAR(10) NULL,
+  USER_CODE VARCHAR(20) NULL,
+  ENTRY_DATE DATETIME NOT NULL,
+  CANCEL CHAR(1) NOT NULL DEFAULT 'N',
+  CANCEL_USER VARCHAR(20) NULL,
+  CANCEL_DATE DATETIME NULL,
+  NMARK CHAR(1) NOT NULL DEFAULT 'N',
+  MARK_DATE DATETIME NULL,
+  NURREMARK VARCHAR(500) NULL,
+  KEY (IP_NO, DO_CODE)
+);
+
+INSERT IGNORE INTO SPECIAL_CARE_ITEM VALUES
+  ('SC01', 'Bed rest'), ('SC02', 'Strict intake/output chart'), ('SC03', 'Fall precautions'),
+  ('SC04', 'Head end elevation 30 degrees'), ('SC05', 'Oral care every 4 hours'), ('SC06', 'Position change every 2 hours'),
+  ('SC07', 'Barrier nursing'), ('SC08', 'Nil by mouth'), ('SC09', 'Vital signs every hour'),
+  ('SC10', 'Blood sugar monitoring'), ('SC11', 'Catheter care'), ('SC12', 'Pressure sore care');
+
+INSERT IGNORE INTO SPECIAL_CARE_TEMPLATE VALUES
+  ('T01', 'Post-operative care', 'D001'), ('T02', 'Bedridden patient', 'D001'), ('T03', 'Isolation care', 'D002');
+
+INSERT IGNORE INTO SPECIAL_CARE_TEMPLATE_ITEM VALUES
+  ('T01', 'SC01'), ('T01', 'SC08'), ('T01', 'SC09'),
+  ('T02', 'SC06'), ('T02', 'SC11'), ('T02', 'SC12'),
+  ('T03', 'SC07'), ('T03', 'SC05');
