@@ -345,6 +345,8 @@ Partial Class EMR_SpecialCareInstructions
                     _DTSCISlno.Clear()
                     For i As Integer = 0 To rptrSCRequestSelected.Items.Count - 1
                         _Row = _DTSCISlno.NewRow
+                        _Slno = _Slno + 1
+                        _Row.Item("Slno") = _Slno
                         _Row.Item("SccSlno") = DirectCast(.Items(i).FindControl("hdnSccSlno"), HtmlInputHidden).Value
                         _Row.Item("ScCode") = DirectCast(.Items(i).FindControl("hdnSpcCareCode"), HtmlInputHidden).Value
                         _Row.Item("SCItemDesc") = DirectCast(.Items(i).FindControl("hdnSpcCareDesc"), HtmlInputHidden).Value
@@ -357,7 +359,7 @@ Partial Class EMR_SpecialCareInstructions
                         _DTSCISlno.Rows.Add(_Row)
                     Next
                 End With
-                _Row = _DTSCISlno.Select("ScCode='" & e.CommandArgument.ToString.Replace("'", "''") & "'").FirstOrDefault
+                _Row = _DTSCISlno.Select("ScCode='" & e.CommandArgument.ToString.Replace("'", "''") & "' AND Cancel <> 'C'").FirstOrDefault
                 _Row("Cancel") = "C"
                 _DTSCISlno.AcceptChanges()
                 rptrSCRequestSelected.DataSource = _DTSCISlno

@@ -182,4 +182,21 @@ Public Class PageTests
         Assert.Matches("div#div_SpecialCareTypeList table#\w* tr# td#$", around("btSave"))
         Assert.Matches("div#div_SpecialCareTypeList table#\w* tr# td#$", around("hidSccDesc"))
     End Sub
+
+    <Fact>
+    Public Sub RemovingARowNumbersTheRestAndCancelsOnlyTheShownRow()
+        Dim ip = Site.NewIpNo()
+        Dim s = Site.Open(ip)
+        For Each code In {"SC01", "SC02", "SC03"}
+            s.AddItem(code)
+        Next
+        s.DeleteRow("SC02")
+        Assert.Equal({"1", "3"}, s.SelectedRows().Values.Select(Function(r) Site.Cell(r, 0)))
+
+        s.AddItem("SC02")
+        s.DeleteRow("SC02")
+        Assert.DoesNotContain("SC02", s.SelectedRows().Keys)
+        s.Save()
+        Assert.Equal({"SC01", "SC03"}, Database.Requests(ip).Select(Function(r) CStr(r("SCN_CODE"))))
+    End Sub
 End Class
