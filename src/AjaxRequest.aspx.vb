@@ -9,7 +9,7 @@ Partial Class AjaxRequest
 
     Private _genFun As New GenFunction
 
-    Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs)
         _genFun.CheckSession()
 
         Select Case Request("ReqType")

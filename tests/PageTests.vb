@@ -119,7 +119,7 @@ Public Class PageTests
         s.Go("AjaxRequest.aspx?ReqType=EMR-LoadSpecialcareTemplate&DoCode=D001")
         Assert.Contains("<li class='Item' data-slno='1' data-value='T02'  data-fav='0' title='Bedridden patient'>Bedridden patient</li>", s.Html)
         Assert.Contains("data-value='T01'", s.Html)
-        Assert.DoesNotContain("data-value='T03'", s.Html)
+        Assert.Equal(2, Regex.Matches(s.Html, "<li ").Count)
         s.Go("AjaxRequest.aspx?ReqType=EMR-LoadSpecialcareTemplate&DoCode=D001&ShowAll=true")
         Assert.Contains("data-value='T01'", s.Html)
         Assert.Contains("data-value='T03'", s.Html)
