@@ -18,8 +18,7 @@ Public Class PageTests
     Public Sub FirstSaveStoresTheSelectionWithTheSessionsUserAndHospital()
         Dim ip = Site.NewIpNo()
         Dim s = Site.Open(ip, "U77", "H09")
-        s.AddItem("SC01")
-        s.AddItem("SC03")
+        s.AddItem("SC01", "SC03")
         s.Save("SC01", "Strict bed rest")
         Assert.Contains("ShowSuccess();", s.Html)
         Dim rows = Database.Requests(ip)
@@ -38,9 +37,7 @@ Public Class PageTests
     Public Sub LaterSaveInsertsUpdatesAndCancels()
         Dim ip = Site.NewIpNo()
         Dim s = Site.Open(ip)
-        For Each code In {"SC01", "SC02", "SC03"}
-            s.AddItem(code)
-        Next
+        s.AddItem("SC01", "SC02", "SC03")
         s.Save("SC01", "one", "SC02", "two")
         Dim first = Database.Requests(ip)
 
@@ -68,8 +65,7 @@ Public Class PageTests
     Public Sub ARowTheNurseMarkedIsShownReadOnly()
         Dim ip = Site.NewIpNo()
         Dim s = Site.Open(ip)
-        s.AddItem("SC02")
-        s.AddItem("SC05")
+        s.AddItem("SC02", "SC05")
         s.Save("SC02", "chart hourly")
         Database.Query("UPDATE SPECIAL_CARE_REQUEST SET NMARK = 'Y', MARK_DATE = '2026-12-01 10:30:00', NURREMARK = 'Done & charted'" &
                        " WHERE IP_NO = @Ip AND SCN_CODE = 'SC02'", "@Ip", ip)
@@ -135,8 +131,7 @@ Public Class PageTests
         s.Save()
         Assert.Contains("ShowError('Error','Please select atleast one request to save')", s.Html)
 
-        s.AddItem("SC01")
-        s.AddItem("SC02")
+        s.AddItem("SC01", "SC02")
         s.Save("SC02", New String("x"c, 2001))
         Assert.Contains("ShowError('Error', 'Error, Cannot Save')", s.Html)
         Assert.Empty(Database.Requests(ip))
@@ -187,9 +182,7 @@ Public Class PageTests
     Public Sub RemovingARowNumbersTheRestAndCancelsOnlyTheShownRow()
         Dim ip = Site.NewIpNo()
         Dim s = Site.Open(ip)
-        For Each code In {"SC01", "SC02", "SC03"}
-            s.AddItem(code)
-        Next
+        s.AddItem("SC01", "SC02", "SC03")
         s.DeleteRow("SC02")
         Assert.Equal({"1", "3"}, s.SelectedRows().Values.Select(Function(r) Site.Cell(r, 0)))
 

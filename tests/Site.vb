@@ -77,9 +77,12 @@ Public Class Site
         Return m.Groups(1).Value
     End Function
 
-    Public Sub AddItem(code As String)
-        Dim row = RowOf("RptrTableSpecialcareList", code)
-        Post(row & "$imgDel.x", "4", row & "$imgDel.y", "4")
+    ''' <summary>Clicks the add button of each item in turn.</summary>
+    Public Sub AddItem(ParamArray codes() As String)
+        For Each code In codes
+            Dim row = RowOf("RptrTableSpecialcareList", code)
+            Post(row & "$imgDel.x", "4", row & "$imgDel.y", "4")
+        Next
     End Sub
 
     Public Sub DeleteRow(code As String)
