@@ -18,7 +18,7 @@ setup() {
   fi
   (cd src && npm install --no-audit --no-fund --silent)
   dotnet build src/App.vbproj -nologo -v q
-  service mariadb start >/dev/null
+  if ! mysqladmin ping >/dev/null 2>&1; then service mariadb start >/dev/null; STARTED_DB=1; fi
   mysql < db/schema.sql
 }
 
@@ -44,7 +44,7 @@ CONF
   FCGI_PID=$!
   nginx -c "$RUN/nginx.conf" -p "$RUN" &
   NGINX_PID=$!
-  trap stop_site EXIT
+  trap stop_site EXIT; trap "exit 1" INT TERM
   for _ in $(seq 60); do
     curl -s -o /dev/null "${SITE_URL}Login.aspx" && return 0
     sleep 1
@@ -55,6 +55,7 @@ CONF
 stop_site() {
   kill "$NGINX_PID" "$FCGI_PID" 2>/dev/null || true
   wait 2>/dev/null || true
+  if [ -n "${STARTED_DB:-}" ]; then service mariadb stop >/dev/null; fi
 }
 
 setup
