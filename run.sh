@@ -46,7 +46,7 @@ CONF
   NGINX_PID=$!
   trap stop_site EXIT; trap "exit 1" INT TERM
   for _ in $(seq 60); do
-    curl -s -o /dev/null "${SITE_URL}Login.aspx" && return 0
+    curl -sf -o /dev/null "${SITE_URL}Login.aspx" && return 0
     sleep 1
   done
   echo "the site did not answer; see $RUN/fastcgi.log" >&2; return 1
