@@ -10,7 +10,7 @@ setup() {
   local missing=()
   for p in mono-fastcgi-server4 nginx mariadb-server libmono-system-web-extensions4.0-cil libmono-system-data4.0-cil \
            libmono-system-transactions4.0-cil; do
-    dpkg-query -W -f="${Status}" "$p" 2>/dev/null | grep -q "ok installed" || missing+=("$p")
+    dpkg-query -W -f='${Status}' "$p" 2>/dev/null | grep -q "ok installed" || missing+=("$p")
   done
   command -v npm >/dev/null || missing+=(npm)
   if [ ${#missing[@]} -gt 0 ]; then
