@@ -80,13 +80,17 @@ Public Class Site
     ''' <summary>Clicks the add button of each item in turn.</summary>
     Public Sub AddItem(ParamArray codes() As String)
         For Each code In codes
-            Dim row = RowOf("RptrTableSpecialcareList", code)
-            Post(row & "$imgDel.x", "4", row & "$imgDel.y", "4")
+            ClickImage("RptrTableSpecialcareList", code)
         Next
     End Sub
 
     Public Sub DeleteRow(code As String)
-        Dim row = RowOf("rptrSCRequestSelected", code)
+        ClickImage("rptrSCRequestSelected", code)
+    End Sub
+
+    ''' <summary>Clicks the image button (imgDel) of the repeater's row that holds the code.</summary>
+    Private Sub ClickImage(repeater As String, code As String)
+        Dim row = RowOf(repeater, code)
         Post(row & "$imgDel.x", "4", row & "$imgDel.y", "4")
     End Sub
 
