@@ -35,23 +35,24 @@ Namespace Cylaza.Sysatro.CAS.Core
             Try
                 Using _Con As MySqlConnection = Db.OpenConnection(), _Tran As MySqlTransaction = _Con.BeginTransaction()
                     For Each _Req As SpecialCareInstructionsDto In oList
-                        Dim _Cmd As New MySqlCommand() With {.Connection = _Con, .Transaction = _Tran}
-                        If Not _Req.IsSaved Then
-                            _Cmd.CommandText = "INSERT INTO SPECIAL_CARE_REQUEST (IP_NO, DO_CODE, SCN_CODE, SCC_REMARK, HO_CODE, USER_CODE, ENTRY_DATE, NMARK)" &
-                                               " VALUES (@IpNo, @DoCode, @ScnCode, @Remark, @HoCode, @User, NOW(), 'N')"
-                            _Cmd.Parameters.AddWithValue("@IpNo", _Req.IpNo)
-                            _Cmd.Parameters.AddWithValue("@DoCode", _Req.DoCode)
-                            _Cmd.Parameters.AddWithValue("@ScnCode", _Req.ScnCode)
-                            _Cmd.Parameters.AddWithValue("@HoCode", _Req.MultiHospitalCode)
-                        ElseIf _Req.Cancel Then
-                            _Cmd.CommandText = "UPDATE SPECIAL_CARE_REQUEST SET CANCEL = 'Y', CANCEL_USER = @User, CANCEL_DATE = NOW() WHERE SCC_SLNO = @SlNo"
-                        Else
-                            _Cmd.CommandText = "UPDATE SPECIAL_CARE_REQUEST SET SCC_REMARK = @Remark WHERE SCC_SLNO = @SlNo"
-                        End If
-                        _Cmd.Parameters.AddWithValue("@Remark", _Req.SccRemark)
-                        _Cmd.Parameters.AddWithValue("@User", _Req.UserCode)
-                        _Cmd.Parameters.AddWithValue("@SlNo", _Req.SccSlNo)
-                        _Cmd.ExecuteNonQuery()
+                        Using _Cmd As New MySqlCommand() With {.Connection = _Con, .Transaction = _Tran}
+                            If Not _Req.IsSaved Then
+                                _Cmd.CommandText = "INSERT INTO SPECIAL_CARE_REQUEST (IP_NO, DO_CODE, SCN_CODE, SCC_REMARK, HO_CODE, USER_CODE, ENTRY_DATE, NMARK)" &
+                                                   " VALUES (@IpNo, @DoCode, @ScnCode, @Remark, @HoCode, @User, NOW(), 'N')"
+                                _Cmd.Parameters.AddWithValue("@IpNo", _Req.IpNo)
+                                _Cmd.Parameters.AddWithValue("@DoCode", _Req.DoCode)
+                                _Cmd.Parameters.AddWithValue("@ScnCode", _Req.ScnCode)
+                                _Cmd.Parameters.AddWithValue("@HoCode", _Req.MultiHospitalCode)
+                            ElseIf _Req.Cancel Then
+                                _Cmd.CommandText = "UPDATE SPECIAL_CARE_REQUEST SET CANCEL = 'Y', CANCEL_USER = @User, CANCEL_DATE = NOW() WHERE SCC_SLNO = @SlNo"
+                            Else
+                                _Cmd.CommandText = "UPDATE SPECIAL_CARE_REQUEST SET SCC_REMARK = @Remark WHERE SCC_SLNO = @SlNo"
+                            End If
+                            _Cmd.Parameters.AddWithValue("@Remark", _Req.SccRemark)
+                            _Cmd.Parameters.AddWithValue("@User", _Req.UserCode)
+                            _Cmd.Parameters.AddWithValue("@SlNo", _Req.SccSlNo)
+                            _Cmd.ExecuteNonQuery()
+                        End Using
                     Next
                     _Tran.Commit()
                 End Using
