@@ -375,13 +375,13 @@ Partial Class EMR_SpecialCareInstructions
             Dim _Slno As Integer = 0
             Dim _st As String
             Dim _templates As DataTable
-            Dim _bllemritem As New SpecialCareInstructionsBLL
+            Dim _BllSpCare As New SpecialCareInstructionsBLL
             Dim _Row As DataRow
             Dim _DTlist As DataTable
 
             _st = hidSccCode.Value
 
-            _templates = _bllemritem.GettemplateInstructions(_st)
+            _templates = _BllSpCare.GettemplateInstructions(_st)
             _DTlist = New DataTable
             _DTlist.Columns.Add("Slno")
             _DTlist.Columns.Add("SccSlno")
